@@ -277,12 +277,12 @@ Public Class DetaljiNalogaForm
     End Sub
 
     ''' <summary>
-    ''' Returns a DateTime, or DBNull.Value for Nothing or unparsable text, so the parameter is sent
-    ''' as NULL.
+    ''' Returns a DateTime read in the grid's dd.MM.yyyy HH:mm format, or DBNull.Value for Nothing or
+    ''' unparsable text, so the parameter is sent as NULL.
     ''' </summary>
     Private Function ParseDateOrNull(value As Object) As Object
         Dim parsedDate As DateTime
-        If DateTime.TryParse(If(value?.ToString(), ""), parsedDate) Then
+        If DateTime.TryParseExact(If(value?.ToString(), ""), "dd.MM.yyyy HH:mm", Nothing, Globalization.DateTimeStyles.None, parsedDate) Then
             Return parsedDate
         End If
         Return DBNull.Value

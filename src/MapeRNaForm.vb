@@ -854,7 +854,7 @@ Public Class MapeRNaForm
         Catch ex As Exception
             MsgBox("Greška kod arhiviranja: " & ex.Message)
         End Try
-        Await UcitajPodatkeAsync()
+        Await PrimijeniFiltreAsync()
 
     End Sub
 

@@ -26,6 +26,10 @@ Public Class KorisniciTests
                panel.Show()
                panel.Close()
                Cekaj(Function() Not IsDBNull(Upit("SELECT ZadnjaOdjava FROM dbo.tblUsPr WHERE Username = @p0", "pogon")))
+               ' Application.Exit closes every form and posts the quit that ends the program's loop;
+               ' here the next DoEvents takes it, so later tests' message boxes still show.
+               Cekaj(Function() Application.OpenForms.Count = 0)
+               Application.DoEvents()
            End Sub)
     End Sub
 

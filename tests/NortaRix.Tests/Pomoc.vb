@@ -17,6 +17,8 @@ Public Module Pomoc
     Public NaDijalog As Action(Of Form)
     Private posluzitelj As Process
     Private greskaDijaloga As Exception
+    Private uiNit As Thread
+    Private ReadOnly poslovi As New Concurrent.BlockingCollection(Of Action)
 
     Public ReadOnly Property Korijen As String
         Get
@@ -51,31 +53,44 @@ Public Module Pomoc
         Next
     End Sub
 
-    ''' <summary>Runs one test's steps on a UI thread of their own and closes its forms after.</summary>
+    ''' <summary>
+    ''' Runs one test's steps on the UI thread and closes its forms after. There is one UI thread for
+    ''' the run, since Mono marshals awaits back to the thread that first made a form.
+    ''' </summary>
     Public Sub UI(koraci As Action)
         PokreniBazu()
         Poruke.Clear()
         Odgovori.Clear()
         NaDijalog = Nothing
         greskaDijaloga = Nothing
+        If uiNit Is Nothing Then
+            uiNit = New Thread(Sub()
+                                   For Each posao In poslovi.GetConsumingEnumerable()
+                                       posao()
+                                   Next
+                               End Sub) With {.IsBackground = True}
+            uiNit.SetApartmentState(ApartmentState.STA)
+            uiNit.Start()
+        End If
         Dim greska As Exception = Nothing
-        Dim nit As New Thread(Sub()
-                                  Dim sat As New Windows.Forms.Timer With {.Interval = 50}
-                                  AddHandler sat.Tick, AddressOf OdgovoriNaDijaloge
-                                  sat.Start()
-                                  Try
-                                      koraci()
-                                  Catch ex As Exception
-                                      greska = ex
-                                  End Try
-                                  For Each f In Application.OpenForms.Cast(Of Form).ToList()
-                                      f.Dispose()
-                                  Next
-                                  sat.Dispose()
-                              End Sub)
-        nit.SetApartmentState(ApartmentState.STA)
-        nit.Start()
-        nit.Join()
+        Using gotovo As New ManualResetEventSlim()
+            poslovi.Add(Sub()
+                            Dim sat As New Windows.Forms.Timer With {.Interval = 50}
+                            AddHandler sat.Tick, AddressOf OdgovoriNaDijaloge
+                            sat.Start()
+                            Try
+                                koraci()
+                            Catch ex As Exception
+                                greska = ex
+                            End Try
+                            For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                                f.Dispose()
+                            Next
+                            sat.Dispose()
+                            gotovo.Set()
+                        End Sub)
+            gotovo.Wait()
+        End Using
         If greska Is Nothing Then greska = greskaDijaloga
         If greska IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(greska).Throw()
     End Sub
@@ -136,5 +151,48 @@ Public Module Pomoc
 
     Public Function Otvoreni(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().LastOrDefault()
+    End Function
+End Module
+
+''' <summary>The order screens as GlavniPanel opens them for a user of the given role.</summary>
+Public Module Zasloni
+    Public Function OtvoriNaloge() As MapeRNaForm
+        Dim forma = DirectCast(Otvori("Administracija", Function(p) p.btnKreiranjeRadneMape), MapeRNaForm)
+        ' The first page, then the reload that the status box schedules 400 ms after Load.
+        Dim kraj = DateTime.Now.AddMilliseconds(700)
+        Cekaj(Function() DateTime.Now > kraj AndAlso forma.dgvNalozi.Rows.Count > 0 AndAlso Not forma.GetType().GetField("loadingInProgress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(forma))
+        Return forma
+    End Function
+
+    Public Function OtvoriProizvodnju(uloga As String) As PracenjeProizvodnjeForm
+        Dim forma = DirectCast(Otvori(uloga, Function(p) p.btnPracenjeProizvodnje), PracenjeProizvodnjeForm)
+        Cekaj(Function() Not forma.picLoading.Visible)
+        Return forma
+    End Function
+
+    Private Function Otvori(uloga As String, gumb As Func(Of GlavniPanel, Button)) As Form
+        KorisnickiKontekst.LoggedInRole = uloga
+        Dim panel As New GlavniPanel With {.Uloga = uloga}
+        panel.Show()
+        gumb(panel).PerformClick()
+        Return panel.pnlSadrzaj.Controls.OfType(Of Form)().Single()
+    End Function
+
+    Public Function Red(forma As MapeRNaForm, brDok As String) As DataGridViewRow
+        Return forma.dgvNalozi.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells("Radni Nalog").Value.ToString() = brDok)
+    End Function
+
+    Public Sub Odaberi(forma As MapeRNaForm, brDok As String)
+        forma.dgvNalozi.CurrentCell = Red(forma, brDok).Cells(0)
+    End Sub
+
+    Public Function MapaNaloga(kupac As String, brDok As String) As String
+        Dim put = IO.Path.Combine(ModulPutanja.GetPutanjaRadniNalozi(), kupac, brDok)
+        IO.Directory.CreateDirectory(put)
+        Return put
+    End Function
+
+    Public Function Stupac(grid As DataGridView, ime As String) As String()
+        Return grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells(ime).Value.ToString()).ToArray()
     End Function
 End Module
