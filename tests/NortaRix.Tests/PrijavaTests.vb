@@ -23,6 +23,11 @@ Public Class PrijavaTests
                Assert.Equal("ured", KorisnickiKontekst.LoggedInUsername)
                Assert.Equal("Administracija", KorisnickiKontekst.LoggedInRole)
                Assert.IsType(Of Date)(Upit("SELECT ZadnjaPrijava FROM dbo.tblUsPr WHERE Username = @p0", "ured"))
+
+               Prijavi("pogon", "pogon123")
+               panel = Otvoreni(Of GlavniPanel)()
+               Cekaj(Function() panel.Text = "MS - Proizvodnja")
+               Assert.Equal("Marko Pogon", panel.lblKorisnik.Text)
            End Sub)
     End Sub
 

@@ -27,7 +27,7 @@ Public Class ProizvodnjaTests
                Assert.Equal("75%", kartica.lblPostotak.Text)
                Assert.True(kartica.lblPostotak.Visible)
                Assert.Null(KarticaNaloga(forma, "25-0008"))
-               Assert.Null(KarticaNaloga(forma, "25-0006"))
+               Assert.Null(KarticaNaloga(forma, "25-0002"))
                Assert.Equal($"AKTIVIRAN ({forma.pnlAktiviran.Controls.Count})", forma.lblAktiviran.Text)
 
                Dim pogon = OtvoriProizvodnju("Proizvodnja")
