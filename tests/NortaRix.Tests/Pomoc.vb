@@ -8,7 +8,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' Runs the forms as a person would: the SQL Server stand-in on a new database with the sample
-''' data (once a run), one UI thread a test, and message boxes answered and recorded.
+''' data (once a run), the forms on one UI thread, and message boxes answered and recorded.
 ''' </summary>
 Public Module Pomoc
     Public ReadOnly Poruke As New List(Of String)
