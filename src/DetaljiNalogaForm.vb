@@ -131,14 +131,16 @@ Public Class DetaljiNalogaForm
 
             While reader.Read()
                 ' The values follow the column order above. The Delete column gets its "X" from
-                ' UseColumnTextForButtonValue.
-                dgvNarudzbaStatus.Rows.Add(
+                ' UseColumnTextForButtonValue. Tag keeps the saved name, the row's key in the table,
+                ' for when the name is edited.
+                Dim red = dgvNarudzbaStatus.Rows.Add(
                 reader("Narudzba").ToString(),
                 Convert.ToBoolean(reader("Naruceno")),
                 If(IsDBNull(reader("DatumNaruceno")), "", CDate(reader("DatumNaruceno")).ToString("dd.MM.yyyy HH:mm")),
                 Convert.ToBoolean(reader("Pristiglo")),
                 If(IsDBNull(reader("DatumPristiglo")), "", CDate(reader("DatumPristiglo")).ToString("dd.MM.yyyy HH:mm"))
             )
+                dgvNarudzbaStatus.Rows(red).Tag = reader("Narudzba").ToString()
             End While
         End Using
     End Sub
@@ -153,7 +155,7 @@ Public Class DetaljiNalogaForm
             If Not String.IsNullOrWhiteSpace(narudzba) Then
                 Dim result = MessageBox.Show($"Obrisati narudžbu '{narudzba}'?", "Potvrda brisanja", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If result = DialogResult.Yes Then
-                    ObrisiNarudzbuIzBaze(BrDok, narudzba)
+                    ObrisiNarudzbuIzBaze(BrDok, If(row.Tag?.ToString(), narudzba))
                     ' The grid row is removed only after the database delete. Otherwise
                     ' SpremiNarudzbe would insert the order again on close.
                     dgvNarudzbaStatus.Rows.RemoveAt(e.RowIndex)
@@ -206,8 +208,8 @@ Public Class DetaljiNalogaForm
 
     ''' <summary>
     ''' For each named row, this does an update and then an insert if no row matched, keyed on BrDok
-    ''' and Narudzba. The new-entry row and rows with blank names are skipped. Notes are saved the
-    ''' same way, trimmed.
+    ''' and the name the row was loaded with (its Tag), or its name for a typed row. The new-entry
+    ''' row and rows with blank names are skipped. Notes are saved the same way, trimmed.
     ''' </summary>
     Private Sub SpremiNarudzbe()
         Using conn As New SqlConnection(ConnectionString)
@@ -224,13 +226,15 @@ Public Class DetaljiNalogaForm
 
                         Dim updateCmd As New SqlCommand("
                 UPDATE dbo.tblNarPr
-                SET Naruceno = @Naruceno,
+                SET Narudzba = @Narudzba,
+                    Naruceno = @Naruceno,
                     DatumNaruceno = @DatumNaruceno,
                     Pristiglo = @Pristiglo,
                     DatumPristiglo = @DatumPristiglo
-                WHERE BrDok = @BrDok AND Narudzba = @Narudzba", conn)
+                WHERE BrDok = @BrDok AND Narudzba = @SpremljenaNarudzba", conn)
                         updateCmd.Parameters.AddWithValue("@BrDok", BrDok)
                         updateCmd.Parameters.AddWithValue("@Narudzba", narudzba)
+                        updateCmd.Parameters.AddWithValue("@SpremljenaNarudzba", If(row.Tag?.ToString(), narudzba))
                         updateCmd.Parameters.AddWithValue("@Naruceno", naruceno)
                         updateCmd.Parameters.AddWithValue("@DatumNaruceno", datumNaruceno)
                         updateCmd.Parameters.AddWithValue("@Pristiglo", pristiglo)
@@ -293,9 +297,10 @@ Public Class DetaljiNalogaForm
         dgvDokumenti.Rows.Clear()
 
 
-        ' The folder is root\Kupac\BrDok, so both properties must be set before the form loads. If
-        ' the folder is missing, the grid is left with no columns.
-        Dim basePath As String = Path.Combine(Path.Combine(GetPutanjaRadniNalozi(), Kupac), BrDok)
+        ' The folder is root\Kupac\BrDok, both cleaned as MapeRNaForm names folders, so both
+        ' properties must be set before the form loads. If the folder is missing, the grid is left
+        ' with no columns.
+        Dim basePath As String = Path.Combine(Path.Combine(GetPutanjaRadniNalozi(), MapeRNaForm.OčistiNazivZaMapu(Kupac)), MapeRNaForm.OčistiNazivZaMapu(BrDok))
 
         If Directory.Exists(basePath) Then
             dgvDokumenti.Columns.Add("Vrsta", "Dokument")

@@ -79,10 +79,9 @@ Public Class GlavniPanel
                 ' username.
                 If rezultat IsNot DBNull.Value AndAlso rezultat IsNot Nothing Then
                     Dim bajtovi As Byte() = CType(rezultat, Byte())
-                    Using ms As New MemoryStream(bajtovi)
-                        picAvatar.Image = Image.FromStream(ms)
-                        picAvatar.SizeMode = PictureBoxSizeMode.Zoom
-                    End Using
+                    ' The image reads its stream for as long as it lives, so the stream stays open.
+                    picAvatar.Image = Image.FromStream(New MemoryStream(bajtovi))
+                    picAvatar.SizeMode = PictureBoxSizeMode.Zoom
                 Else
                     picAvatar.Image = Nothing
                 End If

@@ -42,9 +42,11 @@ Public Class KanbanKartica
             lblPostotak.Text = "0%"
             Return
         End If
-        ' For example, 750 paid of 1000 gives 75. Overpayment is capped at 100, the bar's maximum.
+        ' For example, 750 paid of 1000 gives 75. Overpayment is capped at 100, the bar's maximum,
+        ' and a negative amount paid (a refund) at 0, its minimum.
         Dim postotak As Integer = CInt((iznosPlaceno / zaPlatiti) * 100)
         If postotak > 100 Then postotak = 100
+        If postotak < 0 Then postotak = 0
         ProgressPlaceno.Value = postotak
         lblPostotak.Text = $"{postotak}%"
     End Sub

@@ -56,6 +56,7 @@ Public Class KorisniciForm
         }
         If ofd.ShowDialog() = DialogResult.OK Then
             avatarPutanja = ofd.FileName
+            picAvatar.Image?.Dispose()
             picAvatar.Image = Image.FromFile(avatarPutanja)
             picAvatar.SizeMode = PictureBoxSizeMode.Zoom
             avatarOdabran = True
@@ -94,6 +95,7 @@ Public Class KorisniciForm
             txtUsername.Text = row.Cells("Username").Value.ToString()
             cmbRole.SelectedItem = row.Cells("Role").Value.ToString()
             txtPassword.Text = "" ' lozinka nije poznata
+            avatarOdabran = False ' odabrana slika ne pripada ovom korisniku
         End If
 
         ' 2. DOHVATI AVATAR IZ BAZE
@@ -105,14 +107,14 @@ Public Class KorisniciForm
 
             conn.Open()
             Dim blob = cmd.ExecuteScalar()
+            picAvatar.Image?.Dispose()
 
             If blob IsNot DBNull.Value AndAlso blob IsNot Nothing Then
                 Dim bytes As Byte() = CType(blob, Byte())
 
-                Using ms As New MemoryStream(bytes)
-                    picAvatar.Image = Image.FromStream(ms)
-                    picAvatar.SizeMode = PictureBoxSizeMode.Zoom
-                End Using
+                ' The image reads its stream for as long as it lives, so the stream stays open.
+                picAvatar.Image = Image.FromStream(New MemoryStream(bytes))
+                picAvatar.SizeMode = PictureBoxSizeMode.Zoom
             Else
                 picAvatar.Image = Nothing
             End If
@@ -133,7 +135,7 @@ Public Class KorisniciForm
         Using conn As New SqlConnection(ConnectionString)
             Dim cmd As New SqlCommand("INSERT INTO dbo.tblUsPr (Username, Password, Role) VALUES (@u, @p, @r)", conn)
             cmd.Parameters.AddWithValue("@u", txtUsername.Text)
-            cmd.Parameters.AddWithValue("@p", txtPassword.Text)
+            cmd.Parameters.AddWithValue("@p", ZastitiLozinku(txtPassword.Text))
             cmd.Parameters.AddWithValue("@r", cmbRole.SelectedItem.ToString())
 
             conn.Open()
@@ -161,7 +163,7 @@ Public Class KorisniciForm
                 cmd.Parameters.AddWithValue("@id", id)
 
                 If txtPassword.Text <> "" Then
-                    cmd.Parameters.AddWithValue("@p", txtPassword.Text)
+                    cmd.Parameters.AddWithValue("@p", ZastitiLozinku(txtPassword.Text))
                 End If
 
                 conn.Open()

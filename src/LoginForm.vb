@@ -3,8 +3,8 @@ Imports System.Data.SqlClient
 Public Class LoginForm
 
     ''' <summary>
-    ''' Checks the username and password against dbo.tblUsPr, fills KorisnickiKontekst, stamps
-    ''' ZadnjaPrijava and opens the panel of the user's role.
+    ''' Checks the username and password against dbo.tblUsPr, whose Password is hashed, fills
+    ''' KorisnickiKontekst, stamps ZadnjaPrijava and opens the panel of the user's role.
     ''' </summary>
     Private Sub btnPrijava_Click(sender As Object, e As EventArgs) Handles btnPrijava.Click
         If txtUsername.Text = "" OrElse txtPassword.Text = "" Then
@@ -13,13 +13,12 @@ Public Class LoginForm
         End If
 
         Using conn As New SqlConnection(ConnectionString)
-            Dim cmd As New SqlCommand("SELECT Ime, Role FROM dbo.tblUsPr WHERE Username = @username AND Password = @password", conn)
+            Dim cmd As New SqlCommand("SELECT Ime, Role, Password FROM dbo.tblUsPr WHERE Username = @username", conn)
             cmd.Parameters.AddWithValue("@username", txtUsername.Text)
-            cmd.Parameters.AddWithValue("@password", txtPassword.Text)
 
             conn.Open()
             Using reader = cmd.ExecuteReader()
-                If Not reader.Read() Then
+                If Not reader.Read() OrElse Not ProvjeriLozinku(txtPassword.Text, reader("Password").ToString()) Then
                     MsgBox("Pogrešno korisničko ime ili lozinka.")
                     Exit Sub
                 End If

@@ -39,7 +39,7 @@ Public Class MapeRNaForm
     ''' Replaces every character Windows forbids in a file name with "_". Example: "A/B d.o.o."
     ''' becomes "A_B d.o.o.". A name without such characters comes back unchanged.
     ''' </summary>
-    Private Function OčistiNazivZaMapu(tekst As String) As String
+    Friend Shared Function OčistiNazivZaMapu(tekst As String) As String
         Dim nevaljaniZnakovi = Path.GetInvalidFileNameChars()
         For Each znak In nevaljaniZnakovi
             tekst = tekst.Replace(znak, "_")
@@ -186,7 +186,7 @@ Public Class MapeRNaForm
     'OZNACAVANJE REDOVA
     Private Sub OznaciRed(brDokZaOznaciti As String)
         For Each red As DataGridViewRow In dgvNalozi.Rows
-            If red.Cells("BrDok").Value.ToString() = brDokZaOznaciti Then
+            If red.Cells("Radni Nalog").Value.ToString() = brDokZaOznaciti Then
                 red.Selected = True
                 dgvNalozi.CurrentCell = red.Cells(0)
                 ' Scrolls only when the marked row lies outside the rows currently shown.
@@ -207,8 +207,8 @@ Public Class MapeRNaForm
     ''' </summary>
     Private Sub dgvNalozi_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvNalozi.CellClick
         If e.RowIndex >= 0 Then
-            Dim brDok As String = dgvNalozi.Rows(e.RowIndex).Cells("Radni Nalog").Value.ToString()
-            Dim naziv As String = dgvNalozi.Rows(e.RowIndex).Cells("Kupac").Value.ToString()
+            Dim brDok As String = OčistiNazivZaMapu(dgvNalozi.Rows(e.RowIndex).Cells("Radni Nalog").Value.ToString())
+            Dim naziv As String = OčistiNazivZaMapu(dgvNalozi.Rows(e.RowIndex).Cells("Kupac").Value.ToString())
             Dim provjeriMapu As Integer = ProvjeriStanjeMapa(brDok, naziv)
 
             ' Dohvati vrijednost statusa iz prikaza
@@ -280,9 +280,9 @@ Public Class MapeRNaForm
     End Sub
     Private Sub ProvjeriIliKreirajMapu(brDok As String, naziv As String)
         ' Putanja do glavne mape
-        Dim glavnaMapa As String = Path.Combine(ModulPutanja.GetPutanjaRadniNalozi(), naziv)
+        Dim glavnaMapa As String = Path.Combine(ModulPutanja.GetPutanjaRadniNalozi(), OčistiNazivZaMapu(naziv))
         ' Putanja do podmape (brDok unutar glavne mape)
-        Dim putDoMape As String = Path.Combine(glavnaMapa, brDok)
+        Dim putDoMape As String = Path.Combine(glavnaMapa, OčistiNazivZaMapu(brDok))
 
         ' Ako glavna mapa ne postoji - kreiraj je
         If Not Directory.Exists(glavnaMapa) Then
@@ -480,8 +480,8 @@ Public Class MapeRNaForm
     ''' </summary>
     Private Sub btnKreirajMapu_Click(sender As Object, e As EventArgs) Handles btnKreirajMapu.Click
         If dgvNalozi.CurrentRow IsNot Nothing Then
-            Dim brDok As String = dgvNalozi.CurrentRow.Cells("Radni Nalog").Value.ToString()
-            Dim naziv As String = dgvNalozi.CurrentRow.Cells("Kupac").Value.ToString()
+            Dim brDok As String = OčistiNazivZaMapu(dgvNalozi.CurrentRow.Cells("Radni Nalog").Value.ToString())
+            Dim naziv As String = OčistiNazivZaMapu(dgvNalozi.CurrentRow.Cells("Kupac").Value.ToString())
 
             Dim glavnaMapa As String = Path.Combine(ModulPutanja.GetPutanjaRadniNalozi(), naziv)
             Dim podMapa As String = Path.Combine(glavnaMapa, brDok)
@@ -515,8 +515,8 @@ Public Class MapeRNaForm
             Return
         End If
 
-        Dim brDok As String = dgvNalozi.CurrentRow.Cells("Radni Nalog").Value.ToString()
-        Dim naziv As String = dgvNalozi.CurrentRow.Cells("Kupac").Value.ToString()
+        Dim brDok As String = OčistiNazivZaMapu(dgvNalozi.CurrentRow.Cells("Radni Nalog").Value.ToString())
+        Dim naziv As String = OčistiNazivZaMapu(dgvNalozi.CurrentRow.Cells("Kupac").Value.ToString())
         Dim glavnaMapa As String = Path.Combine(ModulPutanja.GetPutanjaRadniNalozi(), naziv)
         Dim putDoMape As String = Path.Combine(glavnaMapa, brDok)
 
@@ -758,6 +758,11 @@ Public Class MapeRNaForm
     End Function
 
     Private Async Function PrimijeniFiltreAsync() As Task
+        ' A page load still running would drop this one and then fill the grid with its own rows, so
+        ' it is waited for first.
+        Do While loadingInProgress
+            Await Task.Delay(50)
+        Loop
         currentFilter = ""
         filterVrijednosti.Clear()
         DodajSQLFilter(currentFilter, "BrDok", txtBrDok.Text)

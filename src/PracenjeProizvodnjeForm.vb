@@ -23,8 +23,8 @@ Public Class PracenjeProizvodnjeForm
 
         ' 1. Zatvori sve panele prije punjenja
         Me.Invoke(Sub()
-                      ' Layout stays suspended and panels hidden until step 4 resumes them, so
-                      ' each SuspendLayout here needs its ResumeLayout there.
+                      ' Layout stays suspended and panels hidden until step 4 resumes them (or Load,
+                      ' when the load fails), so each SuspendLayout here needs its ResumeLayout there.
                       For Each pnl In panelMap.Values
                           pnl.SuspendLayout()
                           pnl.Visible = False
@@ -259,9 +259,17 @@ Public Class PracenjeProizvodnjeForm
         ' Yielding lets the form finish showing the loading image before the load starts.
         Await Task.Delay(100)
 
-        ' If loading throws, the exception surfaces here and the next line is skipped, so the
-        ' loading image stays visible.
-        Await Task.Run(Sub() UcitajKanbanSigurno())
+        ' If loading throws, the panels that step 1 suspended and hid are shown again, empty, and
+        ' the error is reported.
+        Try
+            Await Task.Run(Sub() UcitajKanbanSigurno())
+        Catch ex As Exception
+            For Each pnl In {pnlAktiviran, pnlMatRezerviran, pnlUIzradi, pnlIzradaGotova, pnlUmontazi, pnlMontGotova, pnlNaplata}
+                pnl.ResumeLayout()
+                pnl.Visible = True
+            Next
+            MsgBox("Greška kod učitavanja podataka: " & ex.Message)
+        End Try
 
         picLoading.Visible = False
     End Sub

@@ -11,6 +11,9 @@ Public Class KanbanKarticaTests
         kartica.PostaviPostotakPlacanja(2500D, 2000D)
         Assert.Equal(100, kartica.ProgressPlaceno.Value)
 
+        kartica.PostaviPostotakPlacanja(-250D, 1000D)
+        Assert.Equal(0, kartica.ProgressPlaceno.Value)
+
         kartica.PostaviPostotakPlacanja(500D, 0D)
         Assert.Equal("0%", kartica.lblPostotak.Text)
 

@@ -44,17 +44,19 @@ Public Class KorisniciTests
                                forma.txtPassword.Text = "prva"
                                forma.cmbRole.SelectedItem = "Proizvodnja"
                                forma.btnDodaj.PerformClick()
-                               Assert.Equal("prva", Upit("SELECT Password FROM dbo.tblUsPr WHERE Username = @p0 AND Role = 'Proizvodnja'", "novi"))
+                               Dim lozinka = Upit("SELECT Password FROM dbo.tblUsPr WHERE Username = @p0 AND Role = 'Proizvodnja'", "novi")
+                               Assert.DoesNotContain("prva", lozinka.ToString())
 
                                Klikni(forma, "novi")
                                Assert.Equal("", forma.txtPassword.Text)
                                forma.cmbRole.SelectedItem = "Administracija"
                                forma.btnUredi.PerformClick()
-                               Assert.Equal("prva", Upit("SELECT Password FROM dbo.tblUsPr WHERE Username = @p0 AND Role = 'Administracija'", "novi"))
+                               Assert.Equal(lozinka, Upit("SELECT Password FROM dbo.tblUsPr WHERE Username = @p0 AND Role = 'Administracija'", "novi"))
                                Klikni(forma, "novi")
                                forma.txtPassword.Text = "druga"
                                forma.btnUredi.PerformClick()
-                               Assert.Equal("druga", Upit("SELECT Password FROM dbo.tblUsPr WHERE Username = @p0", "novi"))
+                               Assert.NotEqual(lozinka, Upit("SELECT Password FROM dbo.tblUsPr WHERE Username = @p0", "novi"))
+                               Assert.False(PrijavaTests.Prijavi("novi", "druga").Visible)
 
                                Klikni(forma, "novi")
                                Odgovori.Enqueue(DialogResult.Yes)

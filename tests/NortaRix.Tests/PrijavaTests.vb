@@ -1,6 +1,6 @@
 Public Class PrijavaTests
 
-    Private Shared Function Prijavi(korisnik As String, lozinka As String) As LoginForm
+    Friend Shared Function Prijavi(korisnik As String, lozinka As String) As LoginForm
         Dim prijava As New LoginForm()
         prijava.Show()
         prijava.txtUsername.Text = korisnik

@@ -32,6 +32,16 @@ Public Class ProizvodnjaTests
 
                Dim pogon = OtvoriProizvodnju("Proizvodnja")
                Assert.False(KarticaNaloga(pogon, "25-0001").lblPostotak.Visible)
+
+               ' An order that can't be read (no date) ends the load with a message and empty columns.
+               Upit("UPDATE dbo.tblPonRnSt SET DatDok = NULL WHERE BrDok = @p0", "25-0007")
+               Try
+                   Dim prazna = OtvoriProizvodnju("Administracija")
+                   Assert.StartsWith("Greška kod učitavanja podataka: ", Poruke.Last())
+                   Assert.True(prazna.pnlNaplata.Visible)
+               Finally
+                   Upit("UPDATE dbo.tblPonRnSt SET DatDok = @p1 WHERE BrDok = @p0", "25-0007", New Date(2025, 7, 16))
+               End Try
            End Sub)
     End Sub
 

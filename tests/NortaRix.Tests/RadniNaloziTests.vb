@@ -29,8 +29,15 @@ Public Class RadniNaloziTests
         UI(Sub()
                Dim forma = OtvoriNaloge()
                Dim nalozi = Function() Stupac(forma.dgvNalozi, "Radni Nalog")
+               ' Applied while the next page is still loading (on a new connection), the filter
+               ' still gives its own rows.
+               SqlClient.SqlConnection.ClearAllPools()
+               forma.dgvNalozi.FirstDisplayedScrollingRowIndex = forma.dgvNalozi.RowCount - 1
+               Pozovi(forma.dgvNalozi, "OnScroll", New ScrollEventArgs(ScrollEventType.EndScroll, 0, ScrollOrientation.VerticalScroll))
                forma.txtBrDok.Text = "25-0007"
-               Cekaj(Function() nalozi().SequenceEqual({"25-0007"}))
+               Dim filtar = DirectCast(Pozovi(forma, "PrimijeniFiltreAsync"), Task)
+               Cekaj(Function() filtar.IsCompleted)
+               Assert.Equal({"25-0007"}, nalozi())
                forma.txtBrDok.Text = ""
                forma.txtBrPon.Text = "25-0106"
                Cekaj(Function() nalozi().SequenceEqual({"25-0006"}))
@@ -50,7 +57,7 @@ Public Class RadniNaloziTests
                Odaberi(forma, "25-0002")
                Assert.Equal("Mapa nije kreirana.", forma.lblPutDoMape.Text)
                forma.btnKreirajMapu.PerformClick()
-               Dim mapa = Path.Combine(ModulPutanja.GetPutanjaRadniNalozi(), "Kovač obrt", "25-0002")
+               Dim mapa = Path.Combine(ModulPutanja.GetPutanjaRadniNalozi(), "Kovač_obrt", "25-0002")
                Assert.True(Directory.Exists(mapa))
                Assert.Equal(mapa, forma.lblPutDoMape.Text)
                Assert.True(forma.btnOtvoriMapu.Visible AndAlso forma.btnDodajDatoteke.Visible AndAlso forma.btnObrisiMapu.Visible)
@@ -166,10 +173,12 @@ Public Class RadniNaloziTests
     Public Sub NarudzbeMaterijalaSeBiljezeIBrisuASpremajuPriZatvaranju()
         UI(Sub()
                Upit("INSERT INTO dbo.tblNarPr (BrDok, Narudzba, Naruceno, DatumNaruceno, Pristiglo) VALUES (@p0, 'Okov', 1, @p1, 0)", "25-0007", New Date(2025, 7, 20, 8, 15, 0))
+               Upit("INSERT INTO dbo.tblNarPr (BrDok, Narudzba, Naruceno, Pristiglo) VALUES (@p0, 'Brtve', 0, 0)", "25-0007")
                Dim detalji As New DetaljiNalogaForm With {.BrDok = "25-0007", .Kupac = "Knežević"}
                detalji.Show()
                Dim narudzbe = detalji.dgvNarudzbaStatus
-               Assert.Equal({"Okov"}, Stupac(narudzbe, "Narudzba"))
+               Assert.Equal({"Okov", "Brtve"}, Stupac(narudzbe, "Narudzba"))
+               narudzbe.Rows(1).Cells("Narudzba").Value = "Brtve EPDM"
                Assert.Equal("20.07.2025 08:15", narudzbe.Rows(0).Cells("DatumNaruceno").Value)
 
                Dim novi = narudzbe.Rows.Add("Staklo", False, "", False, "")
@@ -183,6 +192,8 @@ Public Class RadniNaloziTests
                detalji.txtBiljeske.Text = " Staklo kasni. "
                detalji.Close()
                Assert.IsType(Of Date)(Upit("SELECT DatumNaruceno FROM dbo.tblNarPr WHERE BrDok = @p0 AND Narudzba = 'Staklo' AND Naruceno = 1", "25-0007"))
+               Assert.Null(Upit("SELECT Narudzba FROM dbo.tblNarPr WHERE BrDok = @p0 AND Narudzba = 'Brtve'", "25-0007"))
+               Assert.NotNull(Upit("SELECT Narudzba FROM dbo.tblNarPr WHERE BrDok = @p0 AND Narudzba = 'Brtve EPDM'", "25-0007"))
                Assert.Equal("Staklo kasni.", Upit("SELECT Biljeska FROM dbo.tblBiPr WHERE BrDok = @p0", "25-0007"))
            End Sub)
     End Sub
