@@ -26,7 +26,7 @@ Partial Class GlavniPanel
         Me.pnlIzbornik = New System.Windows.Forms.Panel()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.btnRehauLink = New System.Windows.Forms.Button()
-        Me.btnRadniNalozi = New System.Windows.Forms.Button()
+        Me.btnKomarnici = New System.Windows.Forms.Button()
         Me.btnPracenjeProizvodnje = New System.Windows.Forms.Button()
         Me.btnKreiranjeRadneMape = New System.Windows.Forms.Button()
         Me.Panel4 = New System.Windows.Forms.Panel()
@@ -59,7 +59,7 @@ Partial Class GlavniPanel
         'Panel2
         '
         Me.Panel2.Controls.Add(Me.btnRehauLink)
-        Me.Panel2.Controls.Add(Me.btnRadniNalozi)
+        Me.Panel2.Controls.Add(Me.btnKomarnici)
         Me.Panel2.Controls.Add(Me.btnPracenjeProizvodnje)
         Me.Panel2.Controls.Add(Me.btnKreiranjeRadneMape)
         Me.Panel2.Dock = System.Windows.Forms.DockStyle.Top
@@ -81,18 +81,18 @@ Partial Class GlavniPanel
         Me.btnRehauLink.Text = "Rehau Web Portal"
         Me.btnRehauLink.UseVisualStyleBackColor = True
         '
-        'btnRadniNalozi
+        'btnKomarnici
         '
-        Me.btnRadniNalozi.Dock = System.Windows.Forms.DockStyle.Top
-        Me.btnRadniNalozi.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.btnRadniNalozi.Font = New System.Drawing.Font("Bahnschrift", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
-        Me.btnRadniNalozi.ForeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
-        Me.btnRadniNalozi.Location = New System.Drawing.Point(0, 120)
-        Me.btnRadniNalozi.Name = "btnRadniNalozi"
-        Me.btnRadniNalozi.Size = New System.Drawing.Size(160, 60)
-        Me.btnRadniNalozi.TabIndex = 0
-        Me.btnRadniNalozi.Text = "Komarnici (u dolasku)"
-        Me.btnRadniNalozi.UseVisualStyleBackColor = True
+        Me.btnKomarnici.Dock = System.Windows.Forms.DockStyle.Top
+        Me.btnKomarnici.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnKomarnici.Font = New System.Drawing.Font("Bahnschrift", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
+        Me.btnKomarnici.ForeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.btnKomarnici.Location = New System.Drawing.Point(0, 120)
+        Me.btnKomarnici.Name = "btnKomarnici"
+        Me.btnKomarnici.Size = New System.Drawing.Size(160, 60)
+        Me.btnKomarnici.TabIndex = 0
+        Me.btnKomarnici.Text = "Komarnici (u dolasku)"
+        Me.btnKomarnici.UseVisualStyleBackColor = True
         '
         'btnPracenjeProizvodnje
         '
@@ -222,7 +222,7 @@ Partial Class GlavniPanel
 
     Friend WithEvents pnlIzbornik As Panel
     Friend WithEvents pnlSadrzaj As Panel
-    Friend WithEvents btnRadniNalozi As Button
+    Friend WithEvents btnKomarnici As Button
     Friend WithEvents btnPracenjeProizvodnje As Button
     Friend WithEvents btnKreiranjeRadneMape As Button
     Friend WithEvents lblKorisnik As Label

@@ -1,7 +1,5 @@
 Imports System.Data.SqlClient
 Imports System.IO
-Imports System.Runtime.InteropServices.ComTypes
-Imports System.Security.Claims
 
 Public Class GlavniPanel
 
@@ -27,7 +25,7 @@ Public Class GlavniPanel
     ''' <summary>
     ''' Click dugme "Kreiraj Radni nalog" - Putem funkcije prikazuje formu
     ''' </summary>
-    Private Sub btnKreirajRadniNalog_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnKreiranjeRadneMape.Click
+    Private Sub btnKreiranjeRadneMape_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnKreiranjeRadneMape.Click
         UcitajFormu(New MapeRNaForm)
     End Sub
 
@@ -47,7 +45,7 @@ Public Class GlavniPanel
         Return
     End Sub
 
-    Private Sub btnRadniNalozi_Click(sender As Object, e As EventArgs) Handles btnRadniNalozi.Click
+    Private Sub btnKomarnici_Click(sender As Object, e As EventArgs) Handles btnKomarnici.Click
         UcitajFormu(New KomarniciForm)
     End Sub
 

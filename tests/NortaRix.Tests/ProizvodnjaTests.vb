@@ -88,7 +88,7 @@ Public Class ProizvodnjaTests
                Dim pogon As New GlavniPanel With {.Uloga = "Proizvodnja"}
                pogon.Show()
                Cekaj(Function() Not pogon.btnKreiranjeRadneMape.Visible)
-               pogon.btnRadniNalozi.PerformClick()
+               pogon.btnKomarnici.PerformClick()
                Assert.IsType(Of KomarniciForm)(pogon.pnlSadrzaj.Controls.Cast(Of Control)().Single())
 
                Dim ured As New GlavniPanel With {.Uloga = "Administracija"}
