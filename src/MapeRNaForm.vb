@@ -211,13 +211,6 @@ Public Class MapeRNaForm
             Dim naziv As String = OčistiNazivZaMapu(dgvNalozi.Rows(e.RowIndex).Cells("Kupac").Value.ToString())
             Dim provjeriMapu As Integer = ProvjeriStanjeMapa(brDok, naziv)
 
-            ' Dohvati vrijednost statusa iz prikaza
-            Dim stVrijednost As String = Nothing
-            If dgvNalozi.Columns.Contains("Status") Then
-                Dim cellValue = dgvNalozi.Rows(e.RowIndex).Cells("Status").Value
-                stVrijednost = cellValue?.ToString()
-            End If
-
             ' Dohvati i putanju
             Dim glavnaMapa As String = Path.Combine(ModulPutanja.GetPutanjaRadniNalozi(), naziv)
             Dim putDoMape As String = Path.Combine(glavnaMapa, brDok)
@@ -337,7 +330,6 @@ Public Class MapeRNaForm
 
                 dgvDokumenti.Columns("Putanja").Visible = False
 
-                Directory.GetFiles(putDoMape, "*.*", SearchOption.TopDirectoryOnly)
                 Dim datoteke As String() = Directory.GetFiles(putDoMape, "*.*", SearchOption.TopDirectoryOnly)
 
                 Dim listaZaSortiranje As New List(Of (Vrsta As String, Naziv As String, Putanja As String))
@@ -667,7 +659,7 @@ Public Class MapeRNaForm
     ''' <summary>
     ''' The spinner is centred and shown first. The short delay lets it paint before the query runs.
     ''' </summary>
-    Private Async Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Async Sub MapeRNaForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         picLoading.Visible = True
         picLoading.BringToFront()
