@@ -17,8 +17,8 @@ Public Class AdminPanel
     End Sub
 
     Private Sub btnRadniNalozi_Click(sender As Object, e As EventArgs) Handles btnRadniNalozi.Click
-        Dim mapeKorak As New MapeRNaForm
-        mapeKorak.ShowDialog()
+        Dim frmMape As New MapeRNaForm
+        frmMape.ShowDialog()
     End Sub
 
     Private Sub AdminPanel_Load(sender As Object, e As EventArgs) Handles MyBase.Load

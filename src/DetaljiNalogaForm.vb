@@ -13,14 +13,14 @@ Public Class DetaljiNalogaForm
         lblRadniNalog.Text = "Radni Nalog: " & BrDok
 
         Using conn As New SqlConnection(ConnectionString)
-            Dim cmdRodjak As New SqlCommand("
+            Dim cmdNalog As New SqlCommand("
         SELECT SerijeBoje, Telefon, Ime, Prezime, Status
         FROM dbo.qRnPonRn
         WHERE BrDok = @BrDok", conn)
 
-            cmdRodjak.Parameters.AddWithValue("@BrDok", BrDok)
+            cmdNalog.Parameters.AddWithValue("@BrDok", BrDok)
             conn.Open()
-            Dim reader As SqlDataReader = cmdRodjak.ExecuteReader()
+            Dim reader As SqlDataReader = cmdNalog.ExecuteReader()
 
             Dim procitan As Boolean = reader.Read()
             ' Without a matching row, phone, creator and series show "-".

@@ -107,9 +107,8 @@ Public Class PracenjeProizvodnjeForm
         ' 3. Napuni panele i prikaži ih
         For Each status In karticeZaPanele.Keys
             ' Invoke is synchronous, so each delegate runs before the next iteration.
-            Dim statusKart As String = status
             Me.Invoke(Sub()
-                          panelMap(statusKart).Controls.AddRange(karticeZaPanele(statusKart).ToArray())
+                          panelMap(status).Controls.AddRange(karticeZaPanele(status).ToArray())
                       End Sub)
         Next
         ' 4. Prikaz brojeva kartica na labelima
