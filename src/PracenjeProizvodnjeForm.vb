@@ -222,21 +222,10 @@ Public Class PracenjeProizvodnjeForm
     End Function
 
     Private Function ImaMapu(brDok As String, naziv As String) As Boolean
-        Dim cistNaziv = OčistiNazivZaMapu(naziv)
-        Dim cistBroj = OčistiNazivZaMapu(brDok)
+        Dim cistNaziv = MapeRNaForm.OčistiNazivZaMapu(naziv)
+        Dim cistBroj = MapeRNaForm.OčistiNazivZaMapu(brDok)
         Dim punaPutanja = IO.Path.Combine(GetPutanjaRadniNalozi(), cistNaziv, cistBroj)
         Return IO.Directory.Exists(punaPutanja)
-    End Function
-
-    ''' <summary>
-    ''' Each invalid file name character becomes "_", for example "A/B" becomes "A_B". A name
-    ''' therefore cannot reach into subfolders.
-    ''' </summary>
-    Private Function OčistiNazivZaMapu(tekst As String) As String
-        For Each c In IO.Path.GetInvalidFileNameChars()
-            tekst = tekst.Replace(c, "_") ' konverzija char u String
-        Next
-        Return tekst
     End Function
 
     Private Async Sub PracenjeProizvodnjeForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
