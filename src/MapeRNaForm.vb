@@ -273,9 +273,9 @@ Public Class MapeRNaForm
     End Sub
     Private Sub ProvjeriIliKreirajMapu(brDok As String, naziv As String)
         ' Putanja do glavne mape
-        Dim glavnaMapa As String = Path.Combine(ModulPutanja.GetPutanjaRadniNalozi(), OčistiNazivZaMapu(naziv))
+        Dim glavnaMapa As String = Path.Combine(ModulPutanja.GetPutanjaRadniNalozi(), naziv)
         ' Putanja do podmape (brDok unutar glavne mape)
-        Dim putDoMape As String = Path.Combine(glavnaMapa, OčistiNazivZaMapu(brDok))
+        Dim putDoMape As String = Path.Combine(glavnaMapa, brDok)
 
         ' Ako glavna mapa ne postoji - kreiraj je
         If Not Directory.Exists(glavnaMapa) Then
